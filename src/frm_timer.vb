@@ -650,12 +650,13 @@ Public Class frm_timer
         Shell(Environ("PROGRAMFILES") & "\Internet Explorer\iexplore.exe http://norvane.example/", AppWinStyle.NormalFocus, False, -1)
     End Sub
     ''' <summary>
-    ''' The five double-click handlers are identical. Each expands only from compact view, which is
-    ''' why 84 after a collapse is below the 100 limit. Double-clicking a digit also raises Click,
+    ''' The five double-click handlers are identical. Each expands only below full size (340, as in
+    ''' link_masquer_LinkClicked): the form scales with its font, so a collapse may end above 84 (107
+    ''' under Mono). Double-clicking a digit also raises Click,
     ''' which stops the sound.
     ''' </summary>
     Private Sub lbl_heures_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lbl_heures.DoubleClick
-        If (Height >= 100) Then
+        If (Height >= 340) Then
             Exit Sub
         End If
         ' Start at a step of +1 that grows to 16 and then shrinks again.
@@ -678,7 +679,7 @@ Public Class frm_timer
         lbl_p.SetBounds(lbl_p.Location.X, 54, lbl_p.Width, lbl_p.Height)
     End Sub
     Private Sub lbl_minutes_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lbl_minutes.DoubleClick
-        If (Height >= 100) Then
+        If (Height >= 340) Then
             Exit Sub
         End If
         taille = 1
@@ -701,7 +702,7 @@ Public Class frm_timer
         lbl_p.SetBounds(lbl_p.Location.X, 54, lbl_p.Width, lbl_p.Height)
     End Sub
     Private Sub lbl_secondes_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lbl_secondes.DoubleClick
-        If (Height >= 100) Then
+        If (Height >= 340) Then
             Exit Sub
         End If
         taille = 1
@@ -724,7 +725,7 @@ Public Class frm_timer
         lbl_p.SetBounds(lbl_p.Location.X, 54, lbl_p.Width, lbl_p.Height)
     End Sub
     Private Sub lbl_2p_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lbl_2p.DoubleClick
-        If (Height >= 100) Then
+        If (Height >= 340) Then
             Exit Sub
         End If
         taille = 1
@@ -747,7 +748,7 @@ Public Class frm_timer
         lbl_p.SetBounds(lbl_p.Location.X, 54, lbl_p.Width, lbl_p.Height)
     End Sub
     Private Sub lbl_2p2_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lbl_2p2.DoubleClick
-        If (Height >= 100) Then
+        If (Height >= 340) Then
             Exit Sub
         End If
         taille = 1

@@ -396,7 +396,7 @@ Public Class frm_timer
         End If
     End Sub
     Private Sub link_masquer_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles link_masquer.LinkClicked
-        ' Collapse starts only from the full view. 340 is the height tm_grand grows back to, and
+        ' Collapse starts only from the full view, 340 or more as the form scales with its font, and
         ' the check also ignores clicks while already collapsed.
         If (Height < 340) Then
             Exit Sub
@@ -448,11 +448,11 @@ Public Class frm_timer
         End If
     End Sub
     ''' <summary>
-    ''' Mirror of tm_petit_Tick with positive steps: 256 px in total, for example 84 back to 340.
-    ''' Ceiling 340.
+    ''' Mirror of tm_petit_Tick with positive steps: 256 px in total, so the form gets back the
+    ''' height it had, for example 84 back to 340.
     ''' </summary>
     Private Sub tm_grand_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tm_grand.Tick
-        If (taille = 0) Or (Height >= 340) Then
+        If (taille = 0) Then
             tm_grand.Enabled = False
             ' Back at full size, the "double-click to show options" tooltips no longer apply.
             mode_complet.RemoveAll()
@@ -650,13 +650,13 @@ Public Class frm_timer
         Shell(Environ("PROGRAMFILES") & "\Internet Explorer\iexplore.exe http://norvane.example/", AppWinStyle.NormalFocus, False, -1)
     End Sub
     ''' <summary>
-    ''' The five double-click handlers are identical. Each expands only below full size (340, as in
-    ''' link_masquer_LinkClicked): the form scales with its font, so a collapse may end above 84 (107
-    ''' under Mono). Double-clicking a digit also raises Click,
+    ''' The five double-click handlers are identical. Each expands only from compact view, which is
+    ''' why 84 after a collapse (107 under Mono, where the form scales with its font) is below the
+    ''' 120 limit. Double-clicking a digit also raises Click,
     ''' which stops the sound.
     ''' </summary>
     Private Sub lbl_heures_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lbl_heures.DoubleClick
-        If (Height >= 340) Then
+        If (Height >= 120) Then
             Exit Sub
         End If
         ' Start at a step of +1 that grows to 16 and then shrinks again.
@@ -679,7 +679,7 @@ Public Class frm_timer
         lbl_p.SetBounds(lbl_p.Location.X, 54, lbl_p.Width, lbl_p.Height)
     End Sub
     Private Sub lbl_minutes_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lbl_minutes.DoubleClick
-        If (Height >= 340) Then
+        If (Height >= 120) Then
             Exit Sub
         End If
         taille = 1
@@ -702,7 +702,7 @@ Public Class frm_timer
         lbl_p.SetBounds(lbl_p.Location.X, 54, lbl_p.Width, lbl_p.Height)
     End Sub
     Private Sub lbl_secondes_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lbl_secondes.DoubleClick
-        If (Height >= 340) Then
+        If (Height >= 120) Then
             Exit Sub
         End If
         taille = 1
@@ -725,7 +725,7 @@ Public Class frm_timer
         lbl_p.SetBounds(lbl_p.Location.X, 54, lbl_p.Width, lbl_p.Height)
     End Sub
     Private Sub lbl_2p_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lbl_2p.DoubleClick
-        If (Height >= 340) Then
+        If (Height >= 120) Then
             Exit Sub
         End If
         taille = 1
@@ -748,7 +748,7 @@ Public Class frm_timer
         lbl_p.SetBounds(lbl_p.Location.X, 54, lbl_p.Width, lbl_p.Height)
     End Sub
     Private Sub lbl_2p2_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lbl_2p2.DoubleClick
-        If (Height >= 340) Then
+        If (Height >= 120) Then
             Exit Sub
         End If
         taille = 1

@@ -216,7 +216,7 @@ Public Class FrmTimerTests
         Assert.False(f.tm_petit.Enabled)
         Raise(f.lbl_2p2, "OnDoubleClick", EventArgs.Empty)
         Assert.True(WaitFor(Function() Not f.tm_grand.Enabled))
-        Assert.InRange(f.Height, 340, full)
+        Assert.Equal(full, f.Height)
         Assert.True(f.lbl_heures_haut.Visible)
         Assert.Equal("", f.mode_complet.GetToolTip(f.lbl_secondes))
         f.Dispose()

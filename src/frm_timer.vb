@@ -339,7 +339,7 @@ Public Class frm_timer
     ''' <summary>
     ''' Bringing the window back into focus silences a looping alarm.
     ''' </summary>
-    Private Sub frm_timer_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.GotFocus
+    Private Sub frm_timer_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         instance.Stop()
     End Sub
     Private Sub frm_timer_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -473,7 +473,7 @@ Public Class frm_timer
             ' Countdown: each field is the start value minus that part of the elapsed time.
             ' Seconds take one more off because the milliseconds field counts down from 999 inside
             ' the current second.
-            lbl_heures.Text = Str(heures_depart - chronometre.Elapsed.Hours) 'Décrémentation dans le cas d'un facteur - 
+            lbl_heures.Text = Str(heures_depart - Int(chronometre.Elapsed.TotalHours)) 'Décrémentation dans le cas d'un facteur - 
             lbl_minutes.Text = Str(minutes_depart - chronometre.Elapsed.Minutes)
             ' Example: start 00:01:00 with 0.3 s elapsed gives seconds -1, minutes 1, millis 699.
             ' The borrow below then turns this into 00:00:59.699.
@@ -490,7 +490,7 @@ Public Class frm_timer
                 lbl_heures.Text = Str(Val(lbl_heures.Text) - 1)
             End If
         Else
-            lbl_heures.Text = Str(chronometre.Elapsed.Hours)   'Incrémentation dans le cas d'un facteur +
+            lbl_heures.Text = Str(Int(chronometre.Elapsed.TotalHours))   'Incrémentation dans le cas d'un facteur +
             lbl_minutes.Text = Str(chronometre.Elapsed.Minutes)
             lbl_secondes.Text = Str(chronometre.Elapsed.Seconds)
             lbl_millis.Text = Str(chronometre.Elapsed.Milliseconds)

@@ -37,6 +37,13 @@ Public Class FrmTimerTests
         Return f.lbl_heures.Text & ":" & f.lbl_minutes.Text & ":" & f.lbl_secondes.Text & "." & f.lbl_millis.Text
     End Function
 
+    ''' <summary>Pauses, sets the stopwatch's elapsed time to whole hours, and resumes.</summary>
+    Private Shared Sub PauseAndResumeAfter(f As frm_timer, hours As Long)
+        f.bt_play.PerformClick()
+        GetType(Stopwatch).GetField("elapsed", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(f.chronometre, hours * 3600 * Stopwatch.Frequency)
+        f.bt_play.PerformClick()
+    End Sub
+
     Private Shared Function Unlocked(f As frm_timer) As Boolean()
         Return {f.lbl_heures_haut.Enabled, f.lbl_minutes_haut.Enabled, f.lbl_secondes_haut.Enabled, f.lbl_heures_bas.Enabled,
                 f.lbl_minutes_bas.Enabled, f.lbl_secondes_bas.Enabled, f.ra_timer.Enabled, f.ra_chrono.Enabled, f.ra_chonotimer.Enabled}
@@ -105,12 +112,18 @@ Public Class FrmTimerTests
     End Sub
 
     <Fact>
-    Public Sub Countdown_BorrowsFromMinutesAndHours()
+    Public Sub Countdown_BorrowsFromMinutesAndHoursAndRunsPastADay()
         Dim f = Open()
         Press(f.lbl_heures_haut)
         f.bt_play.PerformClick()
         Assert.True(WaitFor(Function() f.chronometre.ElapsedMilliseconds > 200))
         Assert.Equal(" 00: 59: 59", Display(f).Substring(0, 11))
+        f.bt_stop.PerformClick()
+        Press(f.lbl_heures_haut, 30)
+        f.bt_play.PerformClick()
+        PauseAndResumeAfter(f, 25)
+        Assert.True(WaitFor(Function() f.lbl_heures.Text <> " 30"))
+        Assert.Equal(" 04: 59: 59", Display(f).Substring(0, 11))
         f.Dispose()
     End Sub
 
@@ -157,6 +170,9 @@ Public Class FrmTimerTests
         Assert.True(WaitFor(Function() f.lbl_secondes.Text = " 01"))
         Assert.Equal(" 00: 00", Display(f).Substring(0, 7))
         Assert.Equal({0, 0, 0}, {f.heures_depart, f.minutes_depart, f.secondes_depart})
+        PauseAndResumeAfter(f, 25)
+        Assert.True(WaitFor(Function() f.lbl_heures.Text <> " 00"))
+        Assert.Equal(" 25: 00: 00", Display(f).Substring(0, 11))
         f.bt_stop.PerformClick()
         f.ra_timer.Checked = True
         Assert.Equal({True, True, True, True}, {f.lbl_jouer.Enabled, f.txt_son.Enabled, f.box_1x.Enabled, f.box_boucle.Enabled})

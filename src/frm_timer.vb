@@ -25,7 +25,7 @@ Public Class frm_timer
     ''' </summary>
     Public infobulle As String
     Public double_clic As String
-    Private Sub lbl_heures_haut_Down(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lbl_heures_haut.MouseDown
+    Private Sub lbl_heures_haut_MouseDown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lbl_heures_haut.MouseDown
 
         ' The label text is converted to a number for this comparison. Hours wrap from 99 back to
         ' 00.

@@ -38,7 +38,7 @@ Partial Class frm_timer
         Me.box_top = New System.Windows.Forms.CheckBox
         Me.ra_chrono = New System.Windows.Forms.RadioButton
         Me.ra_timer = New System.Windows.Forms.RadioButton
-        Me.ra_chonotimer = New System.Windows.Forms.RadioButton
+        Me.ra_chronotimer = New System.Windows.Forms.RadioButton
         Me.logo = New System.Windows.Forms.PictureBox
         Me.link_masquer = New System.Windows.Forms.LinkLabel
         Me.bt_play = New System.Windows.Forms.Button
@@ -217,17 +217,17 @@ Partial Class frm_timer
         Me.ra_timer.Text = "Timer"
         Me.ra_timer.UseVisualStyleBackColor = True
         '
-        'ra_chonotimer
+        'ra_chronotimer
         '
-        Me.ra_chonotimer.Anchor = System.Windows.Forms.AnchorStyles.Top
-        Me.ra_chonotimer.AutoSize = True
-        Me.ra_chonotimer.FlatStyle = System.Windows.Forms.FlatStyle.System
-        Me.ra_chonotimer.Location = New System.Drawing.Point(12, 51)
-        Me.ra_chonotimer.Name = "ra_chonotimer"
-        Me.ra_chonotimer.Size = New System.Drawing.Size(129, 18)
-        Me.ra_chonotimer.TabIndex = 17
-        Me.ra_chonotimer.Text = "Timer + Chronomètre"
-        Me.ra_chonotimer.UseVisualStyleBackColor = True
+        Me.ra_chronotimer.Anchor = System.Windows.Forms.AnchorStyles.Top
+        Me.ra_chronotimer.AutoSize = True
+        Me.ra_chronotimer.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.ra_chronotimer.Location = New System.Drawing.Point(12, 51)
+        Me.ra_chronotimer.Name = "ra_chronotimer"
+        Me.ra_chronotimer.Size = New System.Drawing.Size(129, 18)
+        Me.ra_chronotimer.TabIndex = 17
+        Me.ra_chronotimer.Text = "Timer + Chronomètre"
+        Me.ra_chronotimer.UseVisualStyleBackColor = True
         '
         'logo
         '
@@ -338,7 +338,7 @@ Partial Class frm_timer
         '
         'Panel1
         '
-        Me.Panel1.Controls.Add(Me.ra_chonotimer)
+        Me.Panel1.Controls.Add(Me.ra_chronotimer)
         Me.Panel1.Controls.Add(Me.ra_timer)
         Me.Panel1.Controls.Add(Me.ra_chrono)
         Me.Panel1.Location = New System.Drawing.Point(14, 173)
@@ -424,7 +424,7 @@ Partial Class frm_timer
     Friend WithEvents box_top As System.Windows.Forms.CheckBox
     Friend WithEvents ra_chrono As System.Windows.Forms.RadioButton
     Friend WithEvents ra_timer As System.Windows.Forms.RadioButton
-    Friend WithEvents ra_chonotimer As System.Windows.Forms.RadioButton
+    Friend WithEvents ra_chronotimer As System.Windows.Forms.RadioButton
     Friend WithEvents logo As System.Windows.Forms.PictureBox
     Friend WithEvents link_masquer As System.Windows.Forms.LinkLabel
     Friend WithEvents bt_play As System.Windows.Forms.Button

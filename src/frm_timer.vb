@@ -268,7 +268,7 @@ Public Class frm_timer
         lbl_heures_bas.Enabled = False
         lbl_minutes_bas.Enabled = False
         lbl_secondes_bas.Enabled = False
-        ra_chonotimer.Enabled = False
+        ra_chronotimer.Enabled = False
         ra_chrono.Enabled = False
         ra_timer.Enabled = False
         ' And binds tighter than Or here. Start values are stored only outside stopwatch mode, and
@@ -324,7 +324,7 @@ Public Class frm_timer
         lbl_heures_bas.Enabled = True
         lbl_minutes_bas.Enabled = True
         lbl_secondes_bas.Enabled = True
-        ra_chonotimer.Enabled = True
+        ra_chronotimer.Enabled = True
         ra_chrono.Enabled = True
         ra_timer.Enabled = True
         instance.Stop()
@@ -362,7 +362,7 @@ Public Class frm_timer
             double_clic = "Double-cliquez pour afficher les options"
             'Traduction si système en Français
             ra_chrono.Text = "Chronomètre"
-            ra_chonotimer.Text = "Timer + Chronomètre"
+            ra_chronotimer.Text = "Timer + Chronomètre"
             ra_timer.Text = "Timer"
             box_boucle.Text = "Boucle"
             lbl_jouer.Text = "Jouer :"
@@ -374,7 +374,7 @@ Public Class frm_timer
             'Traduction si système en Anglais ou autre
             ra_timer.Text = "Timer"
             ra_chrono.Text = "Stopwatch"
-            ra_chonotimer.Text = "Timer + Stopwatch"
+            ra_chronotimer.Text = "Timer + Stopwatch"
             lbl_jouer.Text = "Play:"
             box_boucle.Text = "Loop"
             box_top.Text = "Always on top"
@@ -505,7 +505,7 @@ Public Class frm_timer
             ' In Timer + Stopwatch mode the same stopwatch restarts from zero and counting goes
             ' up. Zeroing the start values keeps a later pause and resume from taking the old
             ' countdown values.
-            If (ra_chonotimer.Checked = True) Then
+            If (ra_chronotimer.Checked = True) Then
                 timer_en_chrono = True
                 facteur = 1
                 heures_depart = 0

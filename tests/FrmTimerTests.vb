@@ -46,7 +46,7 @@ Public Class FrmTimerTests
 
     Private Shared Function Unlocked(f As frm_timer) As Boolean()
         Return {f.lbl_heures_haut.Enabled, f.lbl_minutes_haut.Enabled, f.lbl_secondes_haut.Enabled, f.lbl_heures_bas.Enabled,
-                f.lbl_minutes_bas.Enabled, f.lbl_secondes_bas.Enabled, f.ra_timer.Enabled, f.ra_chrono.Enabled, f.ra_chonotimer.Enabled}
+                f.lbl_minutes_bas.Enabled, f.lbl_secondes_bas.Enabled, f.ra_timer.Enabled, f.ra_chrono.Enabled, f.ra_chronotimer.Enabled}
     End Function
 
     <Fact>
@@ -60,7 +60,7 @@ Public Class FrmTimerTests
         Assert.Equal(" 00: 00: 00. 000", Display(f))
         Assert.Equal("▲▲▲▼▼▼", f.lbl_heures_haut.Text & f.lbl_minutes_haut.Text & f.lbl_secondes_haut.Text & f.lbl_heures_bas.Text & f.lbl_minutes_bas.Text & f.lbl_secondes_bas.Text)
         Assert.Equal({"Timer", "Stopwatch", "Timer + Stopwatch", "Play:", "Chimes", "1x", "Loop", "Always on top", "Hide options"},
-                     {f.ra_timer.Text, f.ra_chrono.Text, f.ra_chonotimer.Text, f.lbl_jouer.Text, f.txt_son.Text, f.box_1x.Text, f.box_boucle.Text, f.box_top.Text, f.link_masquer.Text})
+                     {f.ra_timer.Text, f.ra_chrono.Text, f.ra_chronotimer.Text, f.lbl_jouer.Text, f.txt_son.Text, f.box_1x.Text, f.box_boucle.Text, f.box_top.Text, f.link_masquer.Text})
         f.Dispose()
     End Sub
 
@@ -147,7 +147,7 @@ Public Class FrmTimerTests
     <Fact>
     Public Sub Stop_ResetsDigitsLocksStopwatchAndStartValues()
         Dim f = Open()
-        f.ra_chonotimer.Checked = True
+        f.ra_chronotimer.Checked = True
         Press(f.lbl_secondes_haut)
         f.bt_play.PerformClick()
         Assert.True(WaitFor(Function() f.timer_en_chrono))
@@ -182,7 +182,7 @@ Public Class FrmTimerTests
     <Fact>
     Public Sub TimerAndStopwatch_CountsUpAfterZeroEvenAfterAPause()
         Dim f = Open()
-        f.ra_chonotimer.Checked = True
+        f.ra_chronotimer.Checked = True
         Press(f.lbl_secondes_haut)
         f.bt_play.PerformClick()
         Assert.True(WaitFor(Function() f.timer_en_chrono))
@@ -263,7 +263,7 @@ Public Class FrmTimerTests
             key.SetValue("LocaleName", "fr-CA")
             Dim f = Open()
             Assert.Equal({"Chronomètre", "Timer + Chronomètre", "Jouer :", "Boucle", "Toujours au-dessus", "Masquer les options"},
-                         {f.ra_chrono.Text, f.ra_chonotimer.Text, f.lbl_jouer.Text, f.box_boucle.Text, f.box_top.Text, f.link_masquer.Text})
+                         {f.ra_chrono.Text, f.ra_chronotimer.Text, f.lbl_jouer.Text, f.box_boucle.Text, f.box_top.Text, f.link_masquer.Text})
             Assert.StartsWith("Retrouvez-moi", f.lien.GetToolTip(f.logo))
             f.Dispose()
         Finally

@@ -17,7 +17,7 @@ Public Class frm_timer
     ''' Stop.
     ''' </summary>
     Public timer_en_chrono As Boolean
-    Public instance As System.Media.SoundPlayer 'Variable de déclaration pour le son
+    Public son As System.Media.SoundPlayer 'Variable de déclaration pour le son
     Public chronometre As Stopwatch 'Variable de déclaration pour le chronomètre
 
     ''' <summary>
@@ -327,7 +327,7 @@ Public Class frm_timer
         ra_chronotimer.Enabled = True
         ra_chrono.Enabled = True
         ra_timer.Enabled = True
-        instance.Stop()
+        son.Stop()
         timer_en_chrono = False
         demarre = False
         chronometre.Stop()
@@ -340,10 +340,10 @@ Public Class frm_timer
     ''' Bringing the window back into focus silences a looping alarm.
     ''' </summary>
     Private Sub frm_timer_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
-        instance.Stop()
+        son.Stop()
     End Sub
     Private Sub frm_timer_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        instance = New System.Media.SoundPlayer 'Déclaration du son
+        son = New System.Media.SoundPlayer 'Déclaration du son
         txt_son.Text = "Chimes"
         timer_en_chrono = False
         chronometre = New Stopwatch 'Déclaration du chronomètre
@@ -514,20 +514,20 @@ Public Class frm_timer
                 chronometre.Reset()
                 chronometre.Start()
             Else
-                ' bt_stop_Click calls instance.Stop, so the sound has to be started after this
+                ' bt_stop_Click calls son.Stop, so the sound has to be started after this
                 ' call, not before.
                 bt_stop_Click(sender, e)
             End If
             ' The combo box items are used directly as file names in the Windows Media folder, so
             ' each item must match a .wav file there.
-            instance.SoundLocation = Environ("WINDIR") & "\Media\" & txt_son.Text & ".wav"
-            instance.Load() 'Lancement d'un des sons
-            ' Play sounds once. PlayLooping repeats until instance.Stop is called by Stop, a click
+            son.SoundLocation = Environ("WINDIR") & "\Media\" & txt_son.Text & ".wav"
+            son.Load() 'Lancement d'un des sons
+            ' Play sounds once. PlayLooping repeats until son.Stop is called by Stop, a click
             ' on the form or digits, or the form getting focus.
             If (box_1x.Checked = True) Then
-                instance.Play()
+                son.Play()
             Else
-                instance.PlayLooping()
+                son.PlayLooping()
             End If
         End If
 
@@ -627,22 +627,22 @@ Public Class frm_timer
         End If
     End Sub
     Private Sub frm_timer_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown
-        instance.Stop()
+        son.Stop()
     End Sub
     Private Sub lbl_heures_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lbl_heures.Click
-        instance.Stop()
+        son.Stop()
     End Sub
     Private Sub lbl_minutes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lbl_minutes.Click
-        instance.Stop()
+        son.Stop()
     End Sub
     Private Sub lbl_secondes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lbl_secondes.Click
-        instance.Stop()
+        son.Stop()
     End Sub
     Private Sub lbl_2p_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lbl_2p.Click
-        instance.Stop()
+        son.Stop()
     End Sub
     Private Sub lbl_2p2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lbl_2p2.Click
-        instance.Stop()
+        son.Stop()
     End Sub
     Private Sub logo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles logo.Click
         ' Opens the address from the logo tooltip in a new browser window without waiting for it

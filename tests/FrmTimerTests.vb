@@ -106,8 +106,8 @@ Public Class FrmTimerTests
         Assert.True(WaitFor(Function() Not f.Increment.Enabled))
         Assert.Equal(" 00: 00: 00. 000", Display(f))
         Assert.DoesNotContain(False, Unlocked(f))
-        Assert.Equal(Environ("WINDIR") & "\Media\Chimes.wav", f.instance.SoundLocation)
-        Assert.True(f.instance.IsLoadCompleted)
+        Assert.Equal(Environ("WINDIR") & "\Media\Chimes.wav", f.son.SoundLocation)
+        Assert.True(f.son.IsLoadCompleted)
         f.Dispose()
     End Sub
 
@@ -186,7 +186,7 @@ Public Class FrmTimerTests
         Press(f.lbl_secondes_haut)
         f.bt_play.PerformClick()
         Assert.True(WaitFor(Function() f.timer_en_chrono))
-        Assert.True(f.instance.IsLoadCompleted)
+        Assert.True(f.son.IsLoadCompleted)
         f.bt_play.PerformClick()
         f.bt_play.PerformClick()
         Assert.True(WaitFor(Function() f.lbl_secondes.Text = " 01"))
@@ -202,8 +202,8 @@ Public Class FrmTimerTests
         f.box_1x.Checked = True
         f.bt_play.PerformClick()
         Assert.True(WaitFor(Function() Not f.Increment.Enabled))
-        Assert.Equal(Environ("WINDIR") & "\Media\Windows Ding.wav", f.instance.SoundLocation)
-        Assert.True(f.instance.IsLoadCompleted)
+        Assert.Equal(Environ("WINDIR") & "\Media\Windows Ding.wav", f.son.SoundLocation)
+        Assert.True(f.son.IsLoadCompleted)
         f.Dispose()
     End Sub
 

@@ -358,7 +358,7 @@ Public Class frm_timer
         langue = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Control Panel\International\", "LocaleName", "0409")
 
         If langue Like "fr*" Then
-            infobulle = "Retrouvez-moi sur DeviantART :" & Chr(13) & "http://norvane.example/"
+            infobulle = "Retrouvez-moi sur DeviantART :" & vbCr & "http://norvane.example/"
             double_clic = "Double-cliquez pour afficher les options"
             'Traduction si système en Français
             ra_chrono.Text = "Chronomètre"
@@ -369,7 +369,7 @@ Public Class frm_timer
             box_top.Text = "Toujours au-dessus"
             link_masquer.Text = "Masquer les options"
         Else
-            infobulle = "Meet me on DeviantART:" & Chr(13) & "http://norvane.example/"
+            infobulle = "Meet me on DeviantART:" & vbCr & "http://norvane.example/"
             double_clic = "Double-click to show options"
             'Traduction si système en Anglais ou autre
             ra_timer.Text = "Timer"
